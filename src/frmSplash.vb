@@ -25,22 +25,22 @@ Public Class frmSplash
         Thread.Sleep(2000)
 
         For Each p As Process In Process.GetProcessesByName("cspClickDemon") 'If CPS is running, kill the process
-            If p.HandleCount > 0 Then p.Kill()
+            If p.HandleCount > 0 Then p.Kill() : p.WaitForExit()
         Next
 
         For Each p As Process In Process.GetProcessesByName("cspMain") 'If CPS is running, kill the process
-            If p.HandleCount > 0 Then p.Kill()
+            If p.HandleCount > 0 Then p.Kill() : p.WaitForExit()
         Next
 
         For Each p As Process In Process.GetProcessesByName("cspSetup") 'If CPS is running, kill the process
-            If p.HandleCount > 0 Then p.Kill()
+            If p.HandleCount > 0 Then p.Kill() : p.WaitForExit()
         Next
 
         For Each p As Process In Process.GetProcessesByName("cspLpInspect") 'If CPS is running, kill the process
-            If p.HandleCount > 0 Then p.Kill()
+            If p.HandleCount > 0 Then p.Kill() : p.WaitForExit()
         Next
 
-        ' Kill returns before the process exits; the pause lets locked files be released.
+        ' Each killed process is waited on until it exits; the pause then lets locked files be released.
         Thread.Sleep(2000)
 
         For Each filePath As String In Directory.GetFiles(updateStartupPath)
