@@ -47,13 +47,13 @@ Public Class frmSplash
             Application.DoEvents()
 
             Try
-                Dim strPath As String = Path.Combine(mainPath, Path.GetFileName(filePath))
+                Dim targetPath As String = Path.Combine(mainPath, Path.GetFileName(filePath))
 
-                If filePath.Length < strPath.Length Then
+                If filePath.Length < targetPath.Length Then
                     Thread.Sleep(5000)
                 End If
 
-                File.Copy(filePath, strPath, True)
+                File.Copy(filePath, targetPath, True)
                 ' Runs only after a successful copy, so a failed file stays staged.
                 File.Delete(filePath)
             Catch exp As Exception
